@@ -91,9 +91,9 @@ namespace SqlServerStub
         {
             var datos = new MemoryStream();
             var cabecera = new byte[8];
+            tipo = 0;
             do
             {
-                tipo = 0;
                 if (!Llenar(red, cabecera)) return null;
                 tipo = cabecera[0];
                 var cuerpo = new byte[(cabecera[2] << 8 | cabecera[3]) - 8];
