@@ -23,6 +23,9 @@ namespace SqlServerStub
         // One connection for all clients; each request holds it alone.
         private static SqliteConnection db;
 
+        // The server's collation, given at login and again with every NVARCHAR column.
+        private static readonly byte[] intercalacion = { 0x09, 0x04, 0xD0, 0x00, 0x34 };
+
         // Usage: SqlServerStub.exe [database file, default datos.db]
         public static void Main(string[] args)
         {
@@ -69,7 +72,9 @@ namespace SqlServerStub
                     else if (tipo == 0x10)
                     {
                         // LOGIN7: collation ENVCHANGE, LOGINACK, DONE
-                        w.Write(new byte[] { 0xE3, 8, 0, 7, 5, 0x09, 0x04, 0xD0, 0x00, 0x34, 0 });
+                        w.Write(new byte[] { 0xE3, 8, 0, 7, 5 });
+                        w.Write(intercalacion);
+                        w.Write((byte)0);
                         Token(w, 0xAD, t =>
                         {
                             t.Write((byte)1);
@@ -200,9 +205,9 @@ namespace SqlServerStub
             {
                 r.ReadByte(); // max length
                 byte[] v = r.ReadBytes(r.ReadByte());
-                if (v.Length == 0) valor = null;
-                else if (tipo == 0x6F) valor = new DateTime(1900, 1, 1).AddDays(BitConverter.ToInt32(v, 0)).AddMilliseconds(BitConverter.ToUInt32(v, 4) * 10 / 3.0);
-                else valor = v.Length == 8 ? BitConverter.ToInt64(v, 0) : BitConverter.ToInt32(v, 0);
+                // an empty value is null
+                if (tipo == 0x6F && v.Length > 0) valor = new DateTime(1900, 1, 1).AddDays(BitConverter.ToInt32(v, 0)).AddMilliseconds(BitConverter.ToUInt32(v, 4) * 10 / 3.0);
+                else if (v.Length > 0) valor = v.Length == 8 ? BitConverter.ToInt64(v, 0) : BitConverter.ToInt32(v, 0);
             }
             return new KeyValuePair<string, object>(nombre, valor);
         }
@@ -223,7 +228,11 @@ namespace SqlServerStub
                 w.Write((ushort)9);
                 w.Write(tipos[i]);
                 if (tipos[i] == 0x26) w.Write((byte)4);
-                if (tipos[i] == 0xE7) w.Write(new byte[] { 0x40, 0x1F, 0x09, 0x04, 0xD0, 0x00, 0x34 });
+                if (tipos[i] == 0xE7)
+                {
+                    w.Write((ushort)8000);
+                    w.Write(intercalacion);
+                }
                 Texto(w, lector.GetName(i), false);
             }
             foreach (object[] fila in filas)
