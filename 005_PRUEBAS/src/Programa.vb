@@ -33,7 +33,7 @@ Friend Module Programa
     End Sub
 
     ' Opens a window with a button of the menu, runs the steps on it, closes it and the menu.
-    ' Any message box on the way fails the test.
+    ' Any message box on the way fails the test (Ejecutar closes it).
     Sub AbrirDesdeMenu(Of T As Form)(boton As Func(Of frmMenu, Button), pasos As Action(Of T))
         Ejecutar(Sub(ventana)
                      If TypeOf ventana Is frmMenu Then
@@ -43,7 +43,6 @@ Friend Module Programa
                          pasos(ventana)
                          ventana.Close()
                      Else
-                         ventana.Close()
                          Throw New Exception("Mensaje inesperado: " & ventana.Text)
                      End If
                  End Sub)
