@@ -234,8 +234,7 @@ namespace DAL
         }
 
         /// <summary>
-        /// The count is read as a short and then widened to int. The caller gets 0 on an empty
-        /// table.
+        /// The count is read as an int. The caller gets 0 on an empty table.
         /// </summary>
         public int GetCuentaReg()
         {
@@ -247,7 +246,7 @@ namespace DAL
                     Conexion.Open();
                     string sql = string.Empty;
                     sql = "Select Count(IdDocu) as Contador From Documentos";
-                    Contador = Conexion.ExecuteScalar<short>(sql);
+                    Contador = Conexion.ExecuteScalar<int>(sql);
                 }
                 catch (Exception ex)
                 {

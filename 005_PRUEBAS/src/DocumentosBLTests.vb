@@ -29,6 +29,22 @@ Public Class DocumentosBLTests
         Assert.Equal(antes + 2, bl.GetContador())
         Assert.Equal(textos.Count, bl.GetContador())
         Assert.Equal(textos.OrderBy(Function(t) t, StringComparer.OrdinalIgnoreCase), textos)
+        ' Past 32767 rows the count still comes back: "zeta listado" doubled 15 times.
+        Dim copiar = Sub(sql As String)
+                         Using c As New SqlClient.SqlConnection(Conexion.ConnectionString), cmd As New SqlClient.SqlCommand(sql, c)
+                             c.Open()
+                             cmd.Parameters.AddWithValue("@d", "zeta listado")
+                             cmd.ExecuteNonQuery()
+                         End Using
+                     End Sub
+        For i = 1 To 15
+            copiar("INSERT INTO Documentos (Fecha,IdPerso,Documento) SELECT Fecha,IdPerso,Documento FROM Documentos WHERE Documento = @d")
+        Next
+        Try
+            Assert.Equal(antes + 32769, bl.GetContador())
+        Finally
+            copiar("DELETE FROM Documentos WHERE Documento = @d")
+        End Try
     End Sub
 
     <Fact>

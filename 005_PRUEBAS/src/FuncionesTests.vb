@@ -28,5 +28,6 @@ Public Class FuncionesTests
     <Fact>
     Public Sub Numeros()
         Assert.Equal(123, f.Numeros("FAC-12A3"))
+        Assert.Equal(202612160042L, f.Numeros("REF-20261216/0042"))
     End Sub
 End Class

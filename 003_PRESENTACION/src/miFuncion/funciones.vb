@@ -43,7 +43,7 @@ Public Class funciones
     End Function
 
     'Funcion que separa los numeros dentro de la cadena, pudiendo utilizarlo como referencias del documento
-    Public Function Numeros(ByVal cadena As String) As Integer
+    Public Function Numeros(ByVal cadena As String) As Long
         Dim dentro As Integer = Len(cadena)
         Dim i As Integer
         Dim sNumeros As String
