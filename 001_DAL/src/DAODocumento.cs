@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Data;
 using System.Data.SqlClient;
-using System.Runtime.CompilerServices;
 using Dapper;
 using ENTIDADES;
 
@@ -34,9 +33,9 @@ namespace DAL
                     var parametros = new DynamicParameters();
                     // The parameters are typed explicitly. Fecha goes as DbType.Date, so any
                     // time-of-day part is not kept.
-                    parametros.Add("@IdPerso", eDocumento.IdPerso, DbType.Int32, null, null, null, null);
-                    parametros.Add("@Fecha", eDocumento.Fecha, DbType.Date, null, null, null, null);
-                    parametros.Add("@Documento", eDocumento.Documento, DbType.String, null, null, null, null);
+                    parametros.Add("@IdPerso", eDocumento.IdPerso, DbType.Int32);
+                    parametros.Add("@Fecha", eDocumento.Fecha, DbType.Date);
+                    parametros.Add("@Documento", eDocumento.Documento, DbType.String);
                     // The VALUES list has no column names, so the table's column order must be
                     // Fecha, IdPerso, Documento (identity excluded). Reordering the table columns
                     // breaks or silently swaps this insert.
@@ -69,10 +68,10 @@ namespace DAL
                 {
                     Conexion.Open();
                     DynamicParameters parametros = new DynamicParameters();
-                    parametros.Add("@IdPerso", DocumentoEditar.IdPerso, DbType.Int32, null, null, null, null);
-                    parametros.Add("@Fecha", DocumentoEditar.Fecha, DbType.Date, null, null, null, null);
-                    parametros.Add("@Documento", DocumentoEditar.Documento, DbType.String, null, null, null, null);
-                    parametros.Add("@Id", DocumentoEditar.IdDocu, DbType.Int32, null, null, null, null);
+                    parametros.Add("@IdPerso", DocumentoEditar.IdPerso, DbType.Int32);
+                    parametros.Add("@Fecha", DocumentoEditar.Fecha, DbType.Date);
+                    parametros.Add("@Documento", DocumentoEditar.Documento, DbType.String);
+                    parametros.Add("@Id", DocumentoEditar.IdDocu, DbType.Int32);
                     sql = "UPDATE Documentos SET IdPerso=@IdPerso,Fecha=@Fecha,Documento=@Documento Where IdDocu=@ID";
                     int fila = Conexion.Execute(sql, parametros);
                     if (fila == 0) throw new System.Exception("Error al modificar Documentos");
@@ -102,7 +101,7 @@ namespace DAL
 
                     string sql = string.Empty;
                     DynamicParameters parametros = new DynamicParameters();
-                    parametros.Add("@Id", ID, DbType.Int32, null, null, null, null);
+                    parametros.Add("@Id", ID, DbType.Int32);
                     sql = "DELETE From Documentos Where IdDocu=@ID";
                     int fila = Conexion.Execute(sql, parametros);
                     if (fila == 0) throw new System.Exception("Error al eliminar un Documento");

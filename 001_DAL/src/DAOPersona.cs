@@ -30,7 +30,7 @@ namespace DAL
                 {
                     Conexion.Open();
                     DynamicParameters parametros = new DynamicParameters();
-                    parametros.Add("@Nombre", ePersona.Nombre, DbType.String, null, null, null, null);
+                    parametros.Add("@Nombre", ePersona.Nombre, DbType.String);
                     // Relies on Nombre being the only non-identity column of Personas, because no
                     // column list is given.
                     string sql = "INSERT INTO Personas Values (@nombre)";
@@ -60,8 +60,8 @@ namespace DAL
                 {
                     Conexion.Open();
                     DynamicParameters parametros = new DynamicParameters();
-                    parametros.Add("@Nombre", PersonaAEditar.Nombre, DbType.String, null, null, null, null);
-                    parametros.Add("@Id", PersonaAEditar.IdPerso, DbType.Int32, null, null, null, null);
+                    parametros.Add("@Nombre", PersonaAEditar.Nombre, DbType.String);
+                    parametros.Add("@Id", PersonaAEditar.IdPerso, DbType.Int32);
                     sql = "UPDATE PersonaS SET Nombre=@Nombre Where IdPerso=@ID";
                     int fila = Conexion.Execute(sql, parametros);
                     if (fila == 0) throw new System.Exception("Error al modificar Personas");
@@ -90,7 +90,7 @@ namespace DAL
 
                     string sql = string.Empty;
                     DynamicParameters parametros = new DynamicParameters();
-                    parametros.Add("@Id", ID, DbType.Int32, null, null, null, null);
+                    parametros.Add("@Id", ID, DbType.Int32);
                     sql = "DELETE From Personas Where IdPerso=@ID";
                     int fila = Conexion.Execute(sql, parametros);
                     if (fila == 0) throw new System.Exception("Error al eliminar una Persona");
