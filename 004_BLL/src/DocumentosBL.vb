@@ -88,9 +88,9 @@ Public Class DocumentosBL
         End Try
     End Function
     Public Function GetContador() As Integer
-        Dim oPersona As New DAODocumento
+        Dim oDocumento As New DAODocumento
         Try
-            Return oPersona.GetCuentaReg()
+            Return oDocumento.GetCuentaReg()
         Catch ex As Exception
             Throw New Exception(ex.Message)
         End Try
