@@ -44,12 +44,12 @@ Public Class funciones
 
     'Funcion que separa los numeros dentro de la cadena, pudiendo utilizarlo como referencias del documento
     Public Function Numeros(ByVal cadena As String) As Long
-        Dim dentro As Integer = Len(cadena)
+        Dim longitud As Integer = Len(cadena)
         Dim i As Integer
         Dim sNumeros As String
         Dim caracter As String
 
-        For i = 1 To dentro
+        For i = 1 To longitud
             caracter = Mid(cadena, i, 1)
             ' Only digits are kept, so "FAC-12A3" gives 123.
             If IsNumeric(caracter) Then
